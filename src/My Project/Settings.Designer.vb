@@ -1,0 +1,49 @@
+Namespace My
+
+    Partial Friend NotInheritable Class MySettings
+        Inherits Global.System.Configuration.ApplicationSettingsBase
+
+        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
+
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                Return defaultInstance
+            End Get
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")> _
+        Public Property ShowMainScreen() As Boolean
+            Get
+                Return CType(Me("ShowMainScreen"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("ShowMainScreen") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")> _
+        Public Property ForceRefresh() As Boolean
+            Get
+                Return CType(Me("ForceRefresh"), Boolean)
+            End Get
+            Set(ByVal value As Boolean)
+                Me("ForceRefresh") = value
+            End Set
+        End Property
+
+    End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.Quick_Icon_Hider.My.MySettings
+            Get
+                Return Global.Quick_Icon_Hider.My.MySettings.Default
+            End Get
+        End Property
+
+    End Module
+
+End Namespace
