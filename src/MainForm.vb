@@ -3,8 +3,8 @@ Public Class MainForm
 #Region "Initialization"
 
     'Imports/declarations
-    Private Declare Auto Function FindWindow Lib "user32.dll" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
-    Private Declare Auto Function FindWindowEx Lib "user32.dll" (ByVal parentHandle As IntPtr, ByVal childAfter As IntPtr, ByVal lclassName As String, ByVal windowTitle As String) As IntPtr
+    Private Declare Auto Function FindWindow Lib "user32.dll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpClassName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpWindowName As String) As IntPtr
+    Private Declare Auto Function FindWindowEx Lib "user32.dll" (ByVal parentHandle As IntPtr, ByVal childAfter As IntPtr, <MarshalAs(UnmanagedType.LPTStr)> ByVal lclassName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal windowTitle As String) As IntPtr
     Private Declare Auto Function ShowWindow Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal nCmdShow As Integer) As Boolean
     Private Declare Function SHChangeNotify Lib "Shell32.dll" (ByVal wEventID As Integer, ByVal uFlags As Integer, ByVal dwItem1 As Integer, ByVal dwItem2 As Integer) As Integer
 
@@ -38,6 +38,7 @@ Public Class MainForm
             ' off.
             ToggleIcons(True)
             SHChangeNotify(&H8000000, 0, 0, 0)
+            TrayIcon.Visible = False
         End If
     End Sub
 
