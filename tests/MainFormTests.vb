@@ -19,7 +19,10 @@ Public Class MainFormTests
         form = New MainForm()
     End Sub
 
+    ' Mono's NotifyIcon does not join the form's components, so the form's Dispose leaves it to a
+    ' finalizer that calls into X11 after the display is gone.
     Public Sub Dispose() Implements IDisposable.Dispose
+        form.TrayIcon.Dispose()
         form.Dispose()
     End Sub
 
@@ -47,6 +50,7 @@ Public Class MainFormTests
             trayOnly.Show()
             Application.DoEvents()
             Assert.False(trayOnly.Visible)
+            trayOnly.TrayIcon.Dispose()
         End Using
     End Sub
 
