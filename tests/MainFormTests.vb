@@ -1,6 +1,7 @@
 ''' <summary>
 ''' One test a job, through MainForm as the program starts it. The desktop is the stand-in in
-''' stubs/ (libuser32.so on LD_LIBRARY_PATH) and the browser is stubs/xdg-open on PATH.
+''' stubs/ (libuser32.so on LD_LIBRARY_PATH); the browser is stubs/xdg-open on PATH, which Mono
+''' reaches through stubs/shellexec.c (LD_PRELOAD).
 ''' </summary>
 Public Class MainFormTests
     Implements IDisposable
