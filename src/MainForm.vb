@@ -21,9 +21,9 @@ Public Class MainForm
     Dim ShowBalloon As Boolean = True
 
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only trayClose sets ForceClose, so closing the window any other way just hides it in the
-        ' tray and leaves the icons as they are.
-        If Not ForceClose Then
+        ' Only trayClose sets ForceClose, so closing the window any other way, short of a logoff or
+        ' shutdown, just hides it in the tray and leaves the icons as they are.
+        If Not ForceClose AndAlso e.CloseReason <> CloseReason.WindowsShutDown Then
             e.Cancel = True
             Me.WindowState = FormWindowState.Minimized
             Me.Hide()
@@ -108,13 +108,19 @@ Public Class MainForm
 #Region "Helper Functions"
 
     ''' <summary>
-    ''' Walks Progman, then its SHELLDLL_DefView child, then the SysListView32 that draws the
-    ''' desktop icons. Every lookup takes the first match only.
+    ''' Finds the SHELLDLL_DefView child of Progman, or else of the first WorkerW window that holds
+    ''' one, then the SysListView32 in it that draws the desktop icons.
     ''' </summary>
     Private Function GetDesktopListviewHandle() As IntPtr
         Dim h As IntPtr, SHELLDLL_DefViewParenthWnd As IntPtr, SysListView32hWnd As IntPtr
         h = FindWindow("Progman", vbNullString)
         SHELLDLL_DefViewParenthWnd = FindWindowEx(h, System.IntPtr.Zero, "SHELLDLL_DefView", vbNullString)
+        h = System.IntPtr.Zero
+        Do While SHELLDLL_DefViewParenthWnd = System.IntPtr.Zero
+            h = FindWindowEx(System.IntPtr.Zero, h, "WorkerW", vbNullString)
+            If h = System.IntPtr.Zero Then Exit Do
+            SHELLDLL_DefViewParenthWnd = FindWindowEx(h, System.IntPtr.Zero, "SHELLDLL_DefView", vbNullString)
+        Loop
         SysListView32hWnd = FindWindowEx(SHELLDLL_DefViewParenthWnd, System.IntPtr.Zero, "SysListView32", vbNullString)
         Return SysListView32hWnd
     End Function

@@ -1,13 +1,14 @@
 /* Stand-in for the Windows desktop shell (user32.dll and Shell32.dll), which these machines lack.
    Built twice, as libuser32.so and libShell32.so, for Mono to load in their place. It holds the
    desktop's window chain, Progman > SHELLDLL_DefView > SysListView32 (the icons), all visible at
-   load, and prints each change on stderr. */
+   load, with an empty WorkerW window beside Progman, and prints each change on stderr. */
 #include <stdint.h>
 #include <stdio.h>
 #include <string.h>
 
 static struct { const char *class_name; intptr_t parent; int visible; } windows[] = {
-    { "", 0, 0 }, { "Progman", 0, 1 }, { "SHELLDLL_DefView", 1, 1 }, { "SysListView32", 2, 1 } };
+    { "", 0, 0 }, { "WorkerW", 0, 1 }, { "Progman", 0, 1 },
+    { "SHELLDLL_DefView", 2, 1 }, { "SysListView32", 3, 1 } };
 static const int count = sizeof windows / sizeof windows[0];
 
 /* Titles are not kept: any title matches. */
@@ -32,6 +33,14 @@ int ShowWindow(intptr_t hwnd, int cmd)
     windows[hwnd].visible = cmd != 0;
     fprintf(stderr, "desktop: %s %s\n", hwnd == count - 1 ? "icons" : windows[hwnd].class_name, cmd ? "shown" : "hidden");
     return was_visible;
+}
+
+/* Moves a window under another, as the shell moves SHELLDLL_DefView under WorkerW. */
+intptr_t SetParent(intptr_t hwnd, intptr_t parent)
+{
+    intptr_t was = windows[hwnd].parent;
+    windows[hwnd].parent = parent;
+    return was;
 }
 
 int IsWindowVisible(intptr_t hwnd)

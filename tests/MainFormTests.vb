@@ -12,6 +12,8 @@ Public Class MainFormTests
     End Function
     <DllImport("user32.dll")> Private Shared Function IsWindowVisible(hwnd As IntPtr) As Boolean
     End Function
+    <DllImport("user32.dll")> Private Shared Function SetParent(hwnd As IntPtr, parent As IntPtr) As IntPtr
+    End Function
 
     Private ReadOnly form As MainForm
 
@@ -65,6 +67,13 @@ Public Class MainFormTests
         form.trayShow.PerformClick()
         Assert.True(form.Visible)
         Assert.Equal(FormWindowState.Normal, form.WindowState)
+
+        ' A logoff or shutdown is let through, and hidden icons come back.
+        form.trayToggle.PerformClick()
+        Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+        GetType(Form).GetMethod("OnFormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {shutdown})
+        Assert.False(shutdown.Cancel)
+        Assert.True(IconsVisible())
     End Sub
 
     <Fact>
@@ -98,6 +107,20 @@ Public Class MainFormTests
         Assert.False(IconsVisible())
         form.trayToggle.PerformClick()
         Assert.True(IconsVisible())
+
+        ' With a wallpaper slideshow the desktop view sits under a WorkerW window, not Progman.
+        Dim progman As IntPtr = FindWindow("Progman", Nothing)
+        Dim defView As IntPtr = FindWindowEx(progman, IntPtr.Zero, "SHELLDLL_DefView", Nothing)
+        Dim listView As IntPtr = FindWindowEx(defView, IntPtr.Zero, "SysListView32", Nothing)
+        SetParent(defView, FindWindow("WorkerW", Nothing))
+        Try
+            form.trayToggle.PerformClick()
+            Assert.False(IsWindowVisible(listView))
+            form.trayToggle.PerformClick()
+            Assert.True(IsWindowVisible(listView))
+        Finally
+            SetParent(defView, progman)
+        End Try
     End Sub
 
     <Fact>
